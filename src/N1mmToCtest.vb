@@ -17,11 +17,6 @@ Public Class N1mmToCtest
     Private Sub 実行Button_Click(sender As Object, e As EventArgs) Handles 実行Button.Click
         Dim MyOpenFileDialog As New System.Windows.Forms.OpenFileDialog()
         Dim WorkFileName As String = ""
-        Dim InText() As String = New String(20) {}
-        Dim index As Integer = 0
-        Dim msg As Integer = 0
-        Dim allStr As String = ""
-        Dim tmp As Integer = 0
 
         Dim MyExportDialog As New System.Windows.Forms.SaveFileDialog()
         Dim ExportName As String
@@ -45,6 +40,17 @@ Public Class N1mmToCtest
             Exit Sub
         End If
 
+        変換(WorkFileName, ExportName)
+        MsgBox("変換が終了しました。", vbInformation)
+    End Sub
+
+    ' Reads the N1MM text file WorkFileName and appends the converted lines to ExportName.
+    Public Sub 変換(ByVal WorkFileName As String, ByVal ExportName As String)
+        Dim index As Integer = 0
+        Dim msg As Integer = 0
+        Dim allStr As String = ""
+        Dim tmp As Integer = 0
+
         Try
             Dim OutStream As New System.IO.StreamWriter(ExportName, True, System.Text.Encoding.GetEncoding("Shift-JIS"))
             Dim FStream As New System.IO.StreamReader(WorkFileName)
@@ -57,9 +63,9 @@ Public Class N1mmToCtest
                 Do While IsNothing(LineData) = False
                     allStr = ""
                     index = 0
-                    ' This splits the line on runs of spaces into InText. The array is reused for
-                    ' every line, so any field a shorter line does not reach keeps the previous
-                    ' line's value.
+                    ' This splits the line on runs of spaces into InText. The array is made anew for
+                    ' every line, so any field a shorter line does not reach stays empty.
+                    Dim InText() As String = New String(20) {}
                     For msg = 1 To Len(LineData)
                         If Mid(LineData, msg, 1) <> " " Then
                             allStr = allStr & Mid(LineData, msg, 1)
@@ -144,7 +150,6 @@ Public Class N1mmToCtest
         Catch ex As Exception
             MsgBox("ファイルが開けません。 " & vbCrLf & "作業を中止します。", vbCritical)
         End Try
-        MsgBox("変換が終了しました。", vbInformation)
     End Sub
 
     Private Sub HelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem.Click
