@@ -40,19 +40,22 @@ Public Class N1mmToCtest
             Exit Sub
         End If
 
-        変換(WorkFileName, ExportName)
+        If Not 変換(WorkFileName, ExportName) Then Exit Sub
         MsgBox("変換が終了しました。", vbInformation)
     End Sub
 
     ' Reads the N1MM text file WorkFileName and appends the converted lines to ExportName.
-    Public Sub 変換(ByVal WorkFileName As String, ByVal ExportName As String)
+    ' Returns False when an error box was shown.
+    Public Function 変換(ByVal WorkFileName As String, ByVal ExportName As String) As Boolean
         Dim index As Integer = 0
         Dim msg As Integer = 0
         Dim allStr As String = ""
         Dim tmp As Integer = 0
 
+        変換 = False
+        Dim OutStream As System.IO.StreamWriter = Nothing
         Try
-            Dim OutStream As New System.IO.StreamWriter(ExportName, True, System.Text.Encoding.GetEncoding("Shift-JIS"))
+            OutStream = New System.IO.StreamWriter(ExportName, True, System.Text.Encoding.GetEncoding("Shift-JIS"))
             Dim FStream As New System.IO.StreamReader(WorkFileName)
             Dim LineData As String
             LineData = FStream.ReadLine()
@@ -140,6 +143,7 @@ Public Class N1mmToCtest
                         Exit Do
                     End If
                 Loop
+                変換 = True
             Catch ex As Exception
                 ' Lines already written stay in the output file.
                 MsgBox("読み取りエラーです。" & vbCrLf & " N1MMのデータではありません。", vbCritical)
@@ -148,9 +152,10 @@ Public Class N1mmToCtest
             OutStream.Close()
             OutStream.Dispose()
         Catch ex As Exception
+            If Not IsNothing(OutStream) Then OutStream.Close()
             MsgBox("ファイルが開けません。 " & vbCrLf & "作業を中止します。", vbCritical)
         End Try
-    End Sub
+    End Function
 
     Private Sub HelpToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles HelpToolStripMenuItem.Click
         System.Windows.Forms.Help.ShowHelp(Me, "NtoCHelp.chm")
