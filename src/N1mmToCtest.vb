@@ -8,10 +8,10 @@ Public Class N1mmToCtest
         Me.Close()
     End Sub
 
-    Private Sub BandmapForm_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub N1mmToCtest_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
-    Private Sub BandmapForm_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+    Private Sub N1mmToCtest_Load(sender As Object, e As System.EventArgs) Handles Me.Load
     End Sub
 
     Private Sub 実行Button_Click(sender As Object, e As EventArgs) Handles 実行Button.Click
