@@ -48,9 +48,9 @@ Public Class N1mmToCtest
     ' Returns False when an error box was shown.
     Public Function 変換(ByVal WorkFileName As String, ByVal ExportName As String) As Boolean
         Dim index As Integer = 0
-        Dim msg As Integer = 0
+        Dim pos As Integer = 0
         Dim allStr As String = ""
-        Dim tmp As Integer = 0
+        Dim inField As Integer = 0
 
         変換 = False
         Dim OutStream As System.IO.StreamWriter = Nothing
@@ -69,17 +69,17 @@ Public Class N1mmToCtest
                     ' This splits the line on runs of spaces into InText. The array is made anew for
                     ' every line, so any field a shorter line does not reach stays empty.
                     Dim InText() As String = New String(20) {}
-                    For msg = 1 To Len(LineData)
-                        If Mid(LineData, msg, 1) <> " " Then
-                            allStr = allStr & Mid(LineData, msg, 1)
-                            tmp = 1
-                        ElseIf Mid(LineData, msg, 1) = " " And tmp = 1 Then
+                    For pos = 1 To Len(LineData)
+                        If Mid(LineData, pos, 1) <> " " Then
+                            allStr = allStr & Mid(LineData, pos, 1)
+                            inField = 1
+                        ElseIf Mid(LineData, pos, 1) = " " And inField = 1 Then
                             InText(index) = allStr
                             allStr = ""
                             index = index + 1
-                            tmp = 0
+                            inField = 0
                         End If
-                        If tmp = 1 And msg = Len(LineData) Then
+                        If inField = 1 And pos = Len(LineData) Then
                             InText(index) = allStr
                             allStr = ""
                         End If
@@ -87,7 +87,7 @@ Public Class N1mmToCtest
                     ' When the second field is not an integer, the first four fields are rotated
                     ' from order 0,1,2,3 to 2,3,0,1. The date is then squeezed to eight digits by
                     ' dropping the characters at positions 5 and 8.
-                    If Not Integer.TryParse(InText(1), msg) Then
+                    If Not Integer.TryParse(InText(1), pos) Then
                         InText(20) = InText(3)
                         InText(19) = InText(2)
                         InText(18) = InText(1)
